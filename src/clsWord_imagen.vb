@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
+Imports Word = Microsoft.Office.Interop.Word
 
 ''' <summary>
 ''' Holds the QR image path, the source document path, and the image size and position settings.
@@ -91,12 +92,77 @@ Public Class clsWord_imagen
         'Lee la configuración de la imagen, la parte del código QR.
         Config_imagen_ancho = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen ancho", "80"))
         Config_imagen_alto = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen alto", "80"))
-        Config_imagen_top = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", "100"))
-        Config_imagen_left = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen top", "100"))
+        Config_imagen_top = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen top", "100"))
+        Config_imagen_left = CShort(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", "100"))
 
         Indice_posicion_horizontal = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion horizontal", CStr(Tipo_orientacion_horizontal.Centrado)))
         Indice_posicion_vertical = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion vertical", CStr(Tipo_orientacion_vertical.Margen_inf_fijo)))
     End Sub
+
+    ''' <summary>
+    ''' Opens the Word file in a new, hidden Word and adds the QR picture as a floating shape, sized and
+    ''' placed by the configuration, in points. A "libre" offset is counted in from its own margin, and
+    ''' Libre from the page's edges. False saves the file in place and quits Word; True shows the
+    ''' document in Word without saving it, so the sample file on disk stays unchanged.
+    ''' </summary>
+    Public Function Anexa_imagen_archivo_word(ByVal Flag_muestra As Boolean) As Boolean
+        Dim objApp As New Word.Application
+        objApp.Visible = False
+        Try
+            Dim objdoc As Word.Document = objApp.Documents.Open(FileName:=(New IO.FileInfo(Path_archivo_origen_word)).FullName)
+            Dim Ancho_util As Single = objdoc.PageSetup.PageWidth - objdoc.PageSetup.LeftMargin - objdoc.PageSetup.RightMargin
+            Dim Alto_util As Single = objdoc.PageSetup.PageHeight - objdoc.PageSetup.TopMargin - objdoc.PageSetup.BottomMargin
+            Dim objShape As Word.Shape = objdoc.Shapes.AddPicture(FileName:=Path_grafico_QR)
+            objShape.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoFalse
+            objShape.Width = Config_imagen_ancho
+            objShape.Height = Config_imagen_alto
+            If Indice_posicion_horizontal = Tipo_orientacion_horizontal.Libre Then
+                objShape.RelativeHorizontalPosition = Word.WdRelativeHorizontalPosition.wdRelativeHorizontalPositionPage
+            Else
+                objShape.RelativeHorizontalPosition = Word.WdRelativeHorizontalPosition.wdRelativeHorizontalPositionMargin
+            End If
+            If Indice_posicion_vertical = Tipo_orientacion_vertical.Libre Then
+                objShape.RelativeVerticalPosition = Word.WdRelativeVerticalPosition.wdRelativeVerticalPositionPage
+            Else
+                objShape.RelativeVerticalPosition = Word.WdRelativeVerticalPosition.wdRelativeVerticalPositionMargin
+            End If
+            Select Case Indice_posicion_horizontal
+                Case Tipo_orientacion_horizontal.Centrado
+                    objShape.Left = Word.WdShapePosition.wdShapeCenter
+                Case Tipo_orientacion_horizontal.Alineado_izq_fijo
+                    objShape.Left = Word.WdShapePosition.wdShapeLeft
+                Case Tipo_orientacion_horizontal.Alineado_der_fijo
+                    objShape.Left = Word.WdShapePosition.wdShapeRight
+                Case Tipo_orientacion_horizontal.Alineado_der_libre
+                    objShape.Left = Ancho_util - Config_imagen_left - Config_imagen_ancho
+                Case Else ' Alineado_izq_libre y Libre
+                    objShape.Left = Config_imagen_left
+            End Select
+            Select Case Indice_posicion_vertical
+                Case Tipo_orientacion_vertical.Centrado
+                    objShape.Top = Word.WdShapePosition.wdShapeCenter
+                Case Tipo_orientacion_vertical.Margen_sup_fijo
+                    objShape.Top = Word.WdShapePosition.wdShapeTop
+                Case Tipo_orientacion_vertical.Margen_inf_fijo
+                    objShape.Top = Word.WdShapePosition.wdShapeBottom
+                Case Tipo_orientacion_vertical.Margen_inf_libre
+                    objShape.Top = Alto_util - Config_imagen_top - Config_imagen_alto
+                Case Else ' Margen_sup_libre y Libre
+                    objShape.Top = Config_imagen_top
+            End Select
+            If Flag_muestra Then
+                objApp.Visible = True
+            Else
+                objdoc.Save()
+                objdoc.Close()
+                objApp.Quit()
+            End If
+        Catch
+            objApp.Quit(SaveChanges:=False)
+            Throw
+        End Try
+        Return True
+    End Function
 
 #End Region
 

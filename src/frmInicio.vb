@@ -67,8 +67,8 @@ Public Class frmInicio
         Config_imagen_alto = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen alto", "80")
         Config_imagen_left = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", "100")
         Config_imagen_top = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen top", "100")
-        Config_imagen_posicion_horizontal = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion horizontal", Tipo_orientacion_horizontal.Derecha)
-        Config_imagen_posicion_vertical = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion vertical", Tipo_orientacion_vertical.Abajo)
+        Config_imagen_posicion_horizontal = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion horizontal", Tipo_orientacion_horizontal.Alineado_der_fijo)
+        Config_imagen_posicion_vertical = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion vertical", Tipo_orientacion_vertical.Margen_inf_fijo)
         Directorio_origen_archivo_word = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Directorio", "Origen Word", "")
         Directorio_destino_archivo_PDF = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Directorio", "Destino PDF", "")
     End Sub
@@ -345,7 +345,7 @@ Public Class frmInicio
         Directory_codigo = Directory_exe & "Codigo\"
         '
         Try
-            Dim listImagePNG As String() = IO.Directory.GetFiles(".png")
+            Dim listImagePNG As String() = IO.Directory.GetFiles(Directory_codigo, "*.png")
             '
             For i As Integer = 0 To listImagePNG.Length - 1 Step 1
                 Call IO.File.Delete(listImagePNG(i))
