@@ -89,11 +89,11 @@ Friend Class Contestador
                     f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Respuesta
                     boton = "Open"
                 End If
-                f.Controls.OfType(Of Button)().First(Function(b) b.Text = boton).PerformClick()
+                ' Clicked from the message loop, not from this tick, so that a box the click opens is answered too.
+                f.BeginInvoke(New Action(AddressOf f.Controls.OfType(Of Button)().First(Function(b) b.Text = boton).PerformClick))
             ElseIf TypeOf f Is frmConfiguracion AndAlso Configurar IsNot Nothing Then
-                Dim accion As Action(Of frmConfiguracion) = Configurar
+                f.BeginInvoke(Configurar, f)
                 Configurar = Nothing
-                accion(CType(f, frmConfiguracion))
             End If
         Next
     End Sub

@@ -66,6 +66,25 @@ Public Class CertificacionTests
         frm.Close()
     End Sub
 
+    ' The folder dialog of Mono browses the personal folder only, so the chosen folder lies there.
+    <Fact>
+    Public Sub Directorio_destino_se_guarda_y_recibe_el_PDF()
+        Dim carpeta As String = Carpeta_nueva(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
+        Dim frm As frmInicio = Form_inicio()
+        Using c As New Contestador(carpeta)
+            frm.mnuArchivo_directorio_PDF.PerformClick()
+            Assert.Equal({"Directorio registrado"}, c.Mensajes)
+        End Using
+        frm.Close()
+        Assert.Equal(carpeta, Leer("Directorio", "Destino PDF"))
+        frm = Preparar(Copia_muestra())
+        Assert.Equal("Documento PDF subido correctamente", Generar(frm))
+        Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "muestra.pdf")))
+        frm.Close()
+        Poner("Directorio", "Destino PDF", "")
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
     <Fact>
     Public Sub Password_incorrecta_muestra_el_mensaje_del_servicio_y_no_toca_el_Word()
         Dim archivo As String = Copia_muestra()

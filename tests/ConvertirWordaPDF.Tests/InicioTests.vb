@@ -3,12 +3,12 @@ Public Class InicioTests
     Public Sub Inicio_carga_la_configuracion_del_registro()
         Poner("Configuracion", "Usuario", "usuario_inicio")
         Poner("Configuracion", "Imagen ancho", "123")
-        Poner("Directorio", "Origen Word", "/origen")
+        Poner("Directorio", "Origen Word", IO.Path.GetTempPath())
         Dim frm As frmInicio = Form_inicio()
         Assert.Equal("Word - PDF", frm.Text)
         Assert.Equal("usuario_inicio", Privado(frm, "Config_usuario"))
         Assert.Equal(123.0F, Privado(frm, "Config_imagen_ancho"))
-        Assert.Equal("/origen", Privado(frm, "Directorio_origen_archivo_word"))
+        Assert.Equal(IO.Path.GetTempPath(), Privado(frm, "Directorio_origen_archivo_word"))
         frm.Close()
     End Sub
 
