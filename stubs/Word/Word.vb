@@ -138,7 +138,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         End Sub
 
         Friend Sub Mostrar()
-            Process.Start("soffice", """" & CopiaTemporal() & """").Dispose()
+            Process.Start("soffice", Soffice.Perfil(Soffice.CarpetaTemporal()) & " """ & CopiaTemporal() & """").Dispose()
         End Sub
 
         Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
@@ -337,7 +337,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         End Sub
     End Class
 
-    ''' <summary>Conversions through Debian's LibreOffice, each with a profile of its own.</summary>
+    ''' <summary>Runs of Debian's LibreOffice, each with a profile of its own.</summary>
     Friend Module Soffice
         Friend Function CarpetaTemporal() As String
             Dim carpeta As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -345,10 +345,14 @@ Namespace Global.Microsoft.Office.Interop.Word
             Return carpeta
         End Function
 
+        ''' <summary>The argument that gives LibreOffice a profile of its own in that folder.</summary>
+        Friend Function Perfil(ByVal carpeta As String) As String
+            Return "-env:UserInstallation=" & New Uri(Path.Combine(carpeta, "perfil")).AbsoluteUri
+        End Function
+
         Friend Function Convertir(ByVal archivo As String, ByVal formato As String) As String
             Dim salida As String = CarpetaTemporal()
-            Dim perfil As String = New Uri(Path.Combine(salida, "perfil")).AbsoluteUri
-            Using proceso As Process = Process.Start("soffice", String.Format("-env:UserInstallation={0} --headless --convert-to {1} --outdir ""{2}"" ""{3}""", perfil, formato, salida, archivo))
+            Using proceso As Process = Process.Start("soffice", String.Format("{0} --headless --convert-to {1} --outdir ""{2}"" ""{3}""", Perfil(salida), formato, salida, archivo))
                 proceso.WaitForExit()
             End Using
             Dim resultado As String = Path.Combine(salida, Path.GetFileNameWithoutExtension(archivo) & "." & formato)
