@@ -3,7 +3,6 @@
 ' a .docx is read and written with DocumentFormat.OpenXml, the PDF export and the visible window go
 ' through LibreOffice (soffice), and a .doc is turned into .docx on Open and back into .doc on Save.
 Imports System.IO
-Imports DocumentFormat.OpenXml
 Imports DocumentFormat.OpenXml.Packaging
 Imports A = DocumentFormat.OpenXml.Drawing
 Imports DW = DocumentFormat.OpenXml.Drawing.Wordprocessing

@@ -17,7 +17,7 @@ Public Interface IwcfSubida
     Function Recibe_documento_QR_certificado(ByVal Usuario As String, ByVal Password As String, ByVal XML_solicitud As String, ByRef XML_respuesta As String) As Boolean
 End Interface
 
-<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single, ConcurrencyMode:=ConcurrencyMode.Single)>
+<ServiceBehavior(InstanceContextMode:=InstanceContextMode.Single)>
 Public Class wcfSubida
     Implements IwcfSubida
 

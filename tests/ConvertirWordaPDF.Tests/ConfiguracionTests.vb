@@ -1,5 +1,5 @@
 Public Class ConfiguracionTests
-    Private Shared Sub Llenar(ByVal frm As frmConfiguracion)
+    Friend Shared Sub Llenar(ByVal frm As frmConfiguracion)
         frm.txtConexion_usuario.Text = " laboratorio "
         frm.txtConexion_password.Text = "clave"
         frm.txtQR_ancho.Text = "90"

@@ -54,12 +54,7 @@ Public Class WordTests
     Public Sub Configuracion_guardada_llega_al_anclaje_sin_cruzar_left_y_top()
         Using frm As New frmConfiguracion, c As New Contestador
             frm.Show()
-            frm.txtConexion_usuario.Text = "u"
-            frm.txtConexion_password.Text = "p"
-            frm.txtQR_ancho.Text = "70"
-            frm.txtQR_alto.Text = "90"
-            frm.txtQR_left.Text = "30"
-            frm.txtQR_top.Text = "200"
+            ConfiguracionTests.Llenar(frm) ' 90 x 70, left 15, top 25
             frm.optHorizontal_libre.Checked = True
             frm.optVertical_libre.Checked = True
             frm.btnAceptar.PerformClick()
@@ -72,10 +67,10 @@ Public Class WordTests
             W_img.Anexa_imagen_archivo_word(False)
         End Using
         Dim a As DW.Anchor = Anclaje(archivo)
-        Assert.Equal(70 * EMU, a.Extent.Cx.Value)
-        Assert.Equal(90 * EMU, a.Extent.Cy.Value)
-        Verifica(a.HorizontalPosition, "page", CStr(30 * EMU))
-        Verifica(a.VerticalPosition, "page", CStr(200 * EMU))
+        Assert.Equal(90 * EMU, a.Extent.Cx.Value)
+        Assert.Equal(70 * EMU, a.Extent.Cy.Value)
+        Verifica(a.HorizontalPosition, "page", CStr(15 * EMU))
+        Verifica(a.VerticalPosition, "page", CStr(25 * EMU))
     End Sub
 
     <Fact>
