@@ -51,6 +51,10 @@ Module Ayuda
 
     Friend Function Form_inicio() As frmInicio
         Poner("Configuracion", "Flag etapa depuracion", "True")
+        ' As the program's Startup does: no WinForms SynchronizationContext on this thread.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+        My.Forms.frmInicio = Nothing ' a fresh window, even when a failed test left the last one open
         Dim frm As frmInicio = My.Forms.frmInicio
         frm.Show()
         Return frm
