@@ -79,7 +79,6 @@ Namespace Global.Microsoft.Office.Interop.Word
 
     Public Class Document
         Private Ruta As String
-        Private Contenido As MemoryStream
         Private Paquete As WordprocessingDocument
         Private Coleccion As Documents
         Private _PageSetup As PageSetup
@@ -102,8 +101,7 @@ Namespace Global.Microsoft.Office.Interop.Word
             Coleccion = documentos
             Dim origen As String = archivo
             If EsDoc() Then origen = Soffice.Convertir(archivo, "docx")
-            Contenido = New MemoryStream(File.ReadAllBytes(origen))
-            Paquete = WordprocessingDocument.Open(Contenido, True)
+            Paquete = WordprocessingDocument.Open(New MemoryStream(File.ReadAllBytes(origen)), True)
             _PageSetup = New PageSetup(Paquete.MainDocumentPart.Document.Body)
             _Shapes = New Shapes(Paquete.MainDocumentPart)
         End Sub
