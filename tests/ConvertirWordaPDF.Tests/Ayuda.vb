@@ -25,6 +25,19 @@ Module Ayuda
         Return IO.Directory.CreateDirectory(IO.Path.Combine(dentro_de, "prueba_" & Guid.NewGuid().ToString("N"))).FullName
     End Function
 
+    ''' <summary>
+    ''' Chooses a new folder from that menu item. It lies in the personal folder, the only one that Mono's
+    ''' folder dialog browses.
+    ''' </summary>
+    Friend Function Elegir_directorio(ByVal menu As ToolStripMenuItem) As String
+        Dim carpeta As String = Carpeta_nueva(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
+        Using c As New Contestador(carpeta)
+            menu.PerformClick()
+            Assert.Equal({"Directorio registrado"}, c.Mensajes)
+        End Using
+        Return carpeta
+    End Function
+
     Friend Function Anclaje(ByVal archivo As String) As DW.Anchor
         Using doc As WordprocessingDocument = WordprocessingDocument.Open(archivo, False)
             Return CType(doc.MainDocumentPart.Document.Body.Descendants(Of DW.Anchor)().Single().CloneNode(True), DW.Anchor)

@@ -66,15 +66,10 @@ Public Class CertificacionTests
         frm.Close()
     End Sub
 
-    ' The folder dialog of Mono browses the personal folder only, so the chosen folder lies there.
     <Fact>
     Public Sub Directorio_destino_se_guarda_y_recibe_el_PDF()
-        Dim carpeta As String = Carpeta_nueva(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
         Dim frm As frmInicio = Form_inicio()
-        Using c As New Contestador(carpeta)
-            frm.mnuArchivo_directorio_PDF.PerformClick()
-            Assert.Equal({"Directorio registrado"}, c.Mensajes)
-        End Using
+        Dim carpeta As String = Elegir_directorio(frm.mnuArchivo_directorio_PDF)
         frm.Close()
         Assert.Equal(carpeta, Leer("Directorio", "Destino PDF"))
         frm = Preparar(Copia_muestra())

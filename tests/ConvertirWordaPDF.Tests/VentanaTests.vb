@@ -15,15 +15,11 @@ Public Class VentanaTests
         frm.Close()
     End Sub
 
-    ' The folder dialog of Mono browses the personal folder only, so the chosen folders lie there.
     <Fact>
     Public Sub Directorio_origen_se_guarda_y_abre_el_dialogo_de_Word_ahi()
-        Dim carpeta As String = Carpeta_nueva(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
         Dim frm As frmInicio = Form_inicio()
-        Using c As New Contestador(carpeta)
-            frm.mnuArchivo_directorio_word.PerformClick()
-            Assert.Equal({"Directorio registrado"}, c.Mensajes)
-            c.Respuesta = Nothing
+        Dim carpeta As String = Elegir_directorio(frm.mnuArchivo_directorio_word)
+        Using c As New Contestador
             frm.btnSeleccionar_archivo_word.PerformClick()
         End Using
         Assert.Equal(carpeta, Leer("Directorio", "Origen Word"))
