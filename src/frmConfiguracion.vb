@@ -57,7 +57,7 @@ Public Class frmConfiguracion
         ' depend on it running first.
         If Valida_parametro_configuracion() Then
             jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Usuario", txtConexion_usuario.Text.Trim())
-            jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Password", txtConexion_password.Text.Trim())
+            jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Password", Protege_password(txtConexion_password.Text.Trim()))
             jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen ancho", Me.QR_ancho)
             jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen alto", Me.QR_alto)
             jsHkey.PonerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", Me.QR_left)
@@ -122,7 +122,7 @@ Public Class frmConfiguracion
 
     Private Sub Carga_configuracion()
         txtConexion_usuario.Text = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Usuario", "")
-        txtConexion_password.Text = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Password", "")
+        txtConexion_password.Text = Desprotege_password(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Password", ""))
         txtQR_ancho.Text = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen ancho", "80")
         txtQR_alto.Text = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen alto", "80")
         txtQR_left.Text = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", "100")

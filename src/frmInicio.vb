@@ -62,7 +62,7 @@ Public Class frmInicio
     ' Inicio CARGA PARAMETROS DE CONFIGURACION
     Private Sub Carga_parametro_configuracion()
         Config_usuario = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Usuario", "")
-        Config_password = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Password", "")
+        Config_password = Desprotege_password(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Password", ""))
         Config_imagen_ancho = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen ancho", "80")
         Config_imagen_alto = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen alto", "80")
         Config_imagen_left = jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Imagen left", "100")
@@ -470,10 +470,10 @@ Public Class frmInicio
         Flag_bien_anexado = False
         Try
             Dim bytes() As Byte = Convert.FromBase64String(Codigo_QR_descargado_base64)
-            Using ms As New IO.MemoryStream(bytes)
-                picDescargado.Image = Image.FromStream(ms)
-                ' The save happens inside the Using because an image from FromStream needs its
-                ' stream open.
+            Using ms As New IO.MemoryStream(bytes), img As Image = Image.FromStream(ms)
+                ' The picture box gets a copy, because an image from FromStream needs its stream
+                ' open and the Using closes it.
+                picDescargado.Image = New Bitmap(img)
                 picDescargado.Image.Save(Path_archivo_QR, System.Drawing.Imaging.ImageFormat.Png)
             End Using
             '
@@ -506,18 +506,22 @@ Public Class frmInicio
         ' INICIO GENERA PDF
         Try
             Dim objApp As New Word.Application
-            Dim objdoc As New Word.Document
+            Dim objdoc As Word.Document
 
             objApp.Visible = False
-            If Not System.IO.File.Exists(Path_archivo_origen_word) Then
-                Throw (New System.Exception(txtArchivo_word.Text & " archivo no existe."))
-            End If
-            ' FullName hands Word an absolute path.
-            objdoc = objApp.Documents.Open(FileName:=(New System.IO.FileInfo(Path_archivo_origen_word)).FullName)
-            objdoc.ExportAsFixedFormat(OutputFileName:=Path_archivo_destino_PDF, ExportFormat:=Word.WdExportFormat.wdExportFormatPDF)
-            ' The export never saves changes back to the Word file.
-            objdoc.Close(SaveChanges:=False)
-            objApp.Quit()
+            Try
+                If Not System.IO.File.Exists(Path_archivo_origen_word) Then
+                    Throw (New System.Exception(txtArchivo_word.Text & " archivo no existe."))
+                End If
+                ' FullName hands Word an absolute path.
+                objdoc = objApp.Documents.Open(FileName:=(New System.IO.FileInfo(Path_archivo_origen_word)).FullName)
+                objdoc.ExportAsFixedFormat(OutputFileName:=Path_archivo_destino_PDF, ExportFormat:=Word.WdExportFormat.wdExportFormatPDF)
+                ' The export never saves changes back to the Word file.
+                objdoc.Close(SaveChanges:=False)
+            Finally
+                ' Word quits after a failed open or export too, so no hidden Word stays behind.
+                objApp.Quit(SaveChanges:=False)
+            End Try
             ' Base64 grows the payload by 4/3. For example, a 3,000,000-byte PDF becomes 4,000,000
             ' characters in the request.
             Documento_PDF_upload_base64 = Convert.ToBase64String(IO.File.ReadAllBytes(Path_archivo_destino_PDF))

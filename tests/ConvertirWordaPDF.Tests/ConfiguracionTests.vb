@@ -22,9 +22,10 @@ Public Class ConfiguracionTests
             Assert.Empty(c.Mensajes)
         End Using
         Assert.Equal("laboratorio", Leer("Configuracion", "Usuario"))
-        Assert.Equal("clave", Leer("Configuracion", "Password"))
+        Assert.NotEqual("clave", Leer("Configuracion", "Password")) ' stored protected, not in plain text
         Assert.Equal({"90", "70", "15", "25", "4", "2"}, {Leer("Configuracion", "Imagen ancho"), Leer("Configuracion", "Imagen alto"), Leer("Configuracion", "Imagen left"), Leer("Configuracion", "Imagen top"), Leer("Configuracion", "Indice posicion horizontal"), Leer("Configuracion", "Indice posicion vertical")})
         Assert.Equal("laboratorio", Privado(frm, "Config_usuario"))
+        Assert.Equal("clave", Privado(frm, "Config_password"))
         Assert.Equal(15.0F, Privado(frm, "Config_imagen_left"))
         Assert.Equal(Tipo_orientacion_horizontal.Alineado_der_libre, Privado(frm, "Config_imagen_posicion_horizontal"))
         frm.Close()
