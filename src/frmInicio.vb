@@ -546,7 +546,7 @@ Public Class frmInicio
         '
         Dim XML_solicitud As String = Crea_XML_solicitud(False)
         Dim XML_respuesta As String = ""
-        Dim Flag_bien_descarga As Boolean = False
+        Dim Flag_no_exito As Boolean = False
         Dim Flag_bien_recibido As Boolean = False
         '
         Try
@@ -579,22 +579,21 @@ Public Class frmInicio
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Upload PDF")
-            ' In this method Flag_bien_descarga = True means the upload failed.
-            Flag_bien_descarga = True
+            Flag_no_exito = True
         End Try
         '
-        If Flag_bien_descarga = False Then
+        If Flag_no_exito = False Then
             Call Extraer_mensaje_respuesta_XML(XML_respuesta)
             If Flag_bien_recibido Then
-                Flag_bien_descarga = (Flag_procesado_respuesta_extraccion_XML = False)
+                Flag_no_exito = (Flag_procesado_respuesta_extraccion_XML = False)
             Else
                 MsgBox(Mensaje_error_respuesta_extraccion_XML, MsgBoxStyle.Exclamation, "Upload PDF")
-                Flag_bien_descarga = True
+                Flag_no_exito = True
             End If
         End If
         '
         Cursor = Cursors.Default
-        If Flag_bien_descarga = False Then
+        If Flag_no_exito = False Then
             ' Clearing the QR makes the next run request a new one instead of resuming.
             Codigo_QR_descargado_base64 = ""
             Documento_PDF_upload_base64 = ""

@@ -11,16 +11,16 @@ Module mdlVersion_windows
     ''' </summary>
     Public Function IsWindowsVistaOrHigher() As Boolean
 
-        Dim IsWindowsTish As Boolean = False
+        Dim IsVistaOrHigher As Boolean = False
         Dim OSVersionInfo As System.OperatingSystem = System.Environment.OSVersion
 
         Select Case OSVersionInfo.Platform
             Case PlatformID.Win32NT
-                If System.Environment.OSVersion.Version.Major >= 6 Then IsWindowsTish = True
+                If System.Environment.OSVersion.Version.Major >= 6 Then IsVistaOrHigher = True
         End Select
 
 
-        Return IsWindowsTish
+        Return IsVistaOrHigher
 
     End Function
 
