@@ -130,8 +130,8 @@ Public Class frmConfiguracion
         ' A stored value that is not numeric or is above 255 makes CByte throw, and nothing in
         ' Load catches it. A number outside the enum matches no Case, so the designer default
         ' (Centrado) stays checked.
-        Dim Indice_horizontal As Tipo_orientacion_horizontal = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion horizontal", CByte(0)))
-        Dim Indice_vertical As Tipo_orientacion_vertical = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion vertical", CByte(3)))
+        Dim Indice_horizontal As Tipo_orientacion_horizontal = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion horizontal", CByte(Tipo_orientacion_horizontal.Centrado)))
+        Dim Indice_vertical As Tipo_orientacion_vertical = CByte(jsHkey.ObtenerSetting(Nombre_aplicacion_global, "Configuracion", "Indice posicion vertical", CByte(Tipo_orientacion_vertical.Margen_inf_fijo)))
         Select Case Indice_horizontal
             Case Tipo_orientacion_horizontal.Alineado_der_fijo
                 optHorizontal_der_fijo.Checked = True
